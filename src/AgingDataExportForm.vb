@@ -74,8 +74,7 @@ Public Class AgingDataExportForm
         End If
 
         Dim sfd As New SaveFileDialog()
-        ' hh is the 12-hour clock, so 14:05:09 gives a time part of 020509.
-        sfd.FileName = String.Format("SupAgingData_{0}.xml", Now.ToString("yyyyMMdd_hhmmss"))
+        sfd.FileName = String.Format("SupAgingData_{0}.xml", Now.ToString("yyyyMMdd_HHmmss"))
         sfd.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
         sfd.FilterIndex = 1
         sfd.RestoreDirectory = True
@@ -95,7 +94,7 @@ Public Class AgingDataExportForm
         End If
 
         Dim sfd As New SaveFileDialog()
-        sfd.FileName = String.Format("CusAgingData_{0}.xml", Now.ToString("yyyyMMdd_hhmmss"))
+        sfd.FileName = String.Format("CusAgingData_{0}.xml", Now.ToString("yyyyMMdd_HHmmss"))
         sfd.Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
         sfd.FilterIndex = 1
         sfd.RestoreDirectory = True

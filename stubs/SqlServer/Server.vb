@@ -63,7 +63,8 @@ Public Module Server
                     Do
                         header = reader.ReadBytes(8)
                         If header.Length < 8 Then Exit Sub
-                        message.Write(reader.ReadBytes(header(2) * 256 + header(3) - 8), 0, header(2) * 256 + header(3) - 8)
+                        Dim body = reader.ReadBytes(header(2) * 256 + header(3) - 8)
+                        message.Write(body, 0, body.Length)
                     Loop Until (header(1) And 1) = 1
                     Dim payload = message.ToArray()
                     Select Case header(0)
